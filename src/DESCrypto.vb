@@ -1,0 +1,47 @@
+Imports System.Security.Cryptography
+Imports System.Text
+Imports System.IO
+
+Public Module DESCrypto
+    'TripleDES file encryption and decryption
+    Public Sub DESCryptor128bit(key As String, sFullFilePath As String, soutput As String, isdecrypt As Boolean)
+        Dim ucs As New ASCIIEncoding
+        Dim fin, fout As FileStream
+        Dim bucs(23) As Byte
+        Dim IV As Byte() = New Byte(7) {&H41, &H6E, &H44, &H1A, &H45, &HB2, &HC8, &HDB}
+        Dim des As New TripleDESCryptoServiceProvider
+
+        If File.Exists(sFullFilePath) Then
+            ucs.GetBytes(key, 0, key.Length, bucs, 0)
+            fin = New FileStream(sFullFilePath, FileMode.Open, FileAccess.Read)
+            fout = New FileStream(Path.Combine(soutput, Path.GetFileName(sFullFilePath)), FileMode.Create, FileAccess.Write)
+            If isdecrypt Then
+                PerformOnFile(fin, fout, des.CreateDecryptor(bucs, IV))
+            Else
+                PerformOnFile(fin, fout, des.CreateEncryptor(bucs, IV))
+            End If
+            fin.Close()
+            fout.Close()
+            des.Clear()
+        End If
+    End Sub
+
+    'common function on file 
+    Private Sub PerformOnFile(fin As Stream, fout As Stream, transformer As ICryptoTransform)
+        Dim ibuf(4096) As Byte
+        Dim pos As Long = 0
+        Dim count As Integer
+        Dim DES As New TripleDESCryptoServiceProvider()
+        fout.SetLength(0)
+        Dim cs As New CryptoStream(fout, transformer, CryptoStreamMode.Write)
+
+        Do While pos < fin.Length
+            count = fin.Read(ibuf, 0, 4096)
+            cs.Write(ibuf, 0, count)
+            pos = CInt((pos + count) / DES.BlockSize * DES.BlockSize)
+        Loop
+        cs.Close()
+        fin.Close()
+    End Sub
+
+End Module
