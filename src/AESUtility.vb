@@ -15,7 +15,6 @@ Namespace Global.AESCore
         Public Function FileProcess(sFullFilePath As String, name As String, processMode As Mode) As Byte()
             Dim content As Byte() = File.ReadAllBytes(sFullFilePath)
             Using aes As Aes = Aes.Create(), keyMaker As New Rfc2898DeriveBytes(name, Salt)
-                aes.KeySize = 256
                 aes.Key = keyMaker.GetBytes(32)
                 aes.IV = keyMaker.GetBytes(16)
                 Dim transformer As ICryptoTransform = If(processMode = Mode.Encrypt, aes.CreateEncryptor(), aes.CreateDecryptor())
