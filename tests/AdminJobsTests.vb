@@ -6,9 +6,8 @@ Public Class AdminJobsTests
     Private ReadOnly content As Byte() = Enumerable.Range(0, 5000).Select(Function(i) CByte(i Mod 253)).ToArray()
 
     Private Function Encrypted(form As MainForm) As String
-        Dim sourcePath As String = Path.Combine(NewFolder(), "document1.txt"), output As String = NewFolder()
-        File.WriteAllBytes(sourcePath, content)
-        Process(form, sourcePath, output)
+        Dim output As String = NewFolder()
+        Process(form, NewFile("document1.txt", content), output)
         Return Directory.GetFiles(output).Single()
     End Function
 
@@ -62,8 +61,7 @@ Public Class AdminJobsTests
 
     <Fact>
     Sub DesKeepsTheNameAndDecryptsBack()
-        Dim sourcePath As String = Path.Combine(NewFolder(), "document1.txt"), encryptedFolder As String = NewFolder(), output As String = NewFolder()
-        File.WriteAllBytes(sourcePath, content)
+        Dim sourcePath As String = NewFile("document1.txt", content), encryptedFolder As String = NewFolder(), output As String = NewFolder()
         Using form As MainForm = OpenForm()
             form.encType.Items.Add("DES (128bit)")
             form.encType.SelectedIndex = 1

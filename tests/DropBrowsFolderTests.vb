@@ -8,8 +8,7 @@ Public Class DropBrowsFolderTests
 
     <Fact>
     Sub FileDropSetsTheSourceAndAFolderDropIsIgnored()
-        Dim sourcePath As String = Path.Combine(NewFolder(), "document1.txt")
-        File.WriteAllBytes(sourcePath, New Byte(20479) {})
+        Dim sourcePath As String = NewFile("document1.txt", New Byte(20479) {})
         Using form As MainForm = OpenForm()
             Drop(form.inputFile, sourcePath)
             Assert.Equal(sourcePath, form.inputFile.SelectedString)
@@ -37,8 +36,7 @@ Public Class DropBrowsFolderTests
 
     <Fact>
     Sub ClearEmptiesThePathAndKeepsTheSize()
-        Dim sourcePath As String = Path.Combine(NewFolder(), "document1.txt")
-        File.WriteAllBytes(sourcePath, New Byte(2047) {})
+        Dim sourcePath As String = NewFile("document1.txt", New Byte(2047) {})
         Using form As MainForm = OpenForm()
             Drop(form.inputFile, sourcePath)
             form.vcount.Text = "-"

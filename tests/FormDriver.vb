@@ -13,6 +13,12 @@ Friend Module FormDriver
         Return folder
     End Function
 
+    Function NewFile(name As String, bytes As Byte()) As String
+        Dim filePath As String = Path.Combine(NewFolder(), name)
+        File.WriteAllBytes(filePath, bytes)
+        Return filePath
+    End Function
+
     Function OpenForm() As MainForm
         Dim form As New MainForm
         form.Show()

@@ -3,12 +3,6 @@ Imports System.Text.RegularExpressions
 Public Class MainFormTests
     Private ReadOnly content As Byte() = Enumerable.Range(0, 3000).Select(Function(i) CByte(i Mod 251)).ToArray()
 
-    Private Function Source(name As String) As String
-        Dim sourcePath As String = Path.Combine(NewFolder(), name)
-        File.WriteAllBytes(sourcePath, content)
-        Return sourcePath
-    End Function
-
     <Fact>
     Sub StartsInUserModeWithoutAdminKey()
         Dim designed As New MainForm
@@ -23,7 +17,7 @@ Public Class MainFormTests
 
     <Fact>
     Sub EncryptsOneFileAndLogsIt()
-        Dim sourcePath As String = Source("document1.txt"), output As String = NewFolder()
+        Dim sourcePath As String = NewFile("document1.txt", content), output As String = NewFolder()
         Using form As MainForm = OpenForm()
             Dim shown As List(Of String) = Process(form, sourcePath, output)
             Dim written As String = Directory.GetFiles(output).Single()
@@ -38,7 +32,7 @@ Public Class MainFormTests
 
     <Fact>
     Sub RefusesMissingBoxesAndShortNames()
-        Dim output As String = NewFolder(), shortPath As String = Source("short.txt")
+        Dim output As String = NewFolder(), shortPath As String = NewFile("short.txt", content)
         Using form As MainForm = OpenForm()
             Assert.Equal({"NOTICE: No input file selected."}, Process(form, Nothing, output))
             Assert.Equal({"NOTICE: No output Folder selected."}, Process(form, shortPath, ""))
@@ -52,10 +46,10 @@ Public Class MainFormTests
     Sub EncryptsOnlyConFilesNamedAsAsked()
         Dim output As String = NewFolder()
         Using form As MainForm = OpenForm()
-            Process(form, Source("12345678OBSAREL01.CON"), output)
+            Process(form, NewFile("12345678OBSAREL01.CON", content), output)
             Assert.Matches("^12345678OBSAREL01[0-9A-F]{40}_EC256\.CON$", Path.GetFileName(Directory.GetFiles(output).Single()))
 
-            Dim wrongPath As String = Source("1234567XOBSAREL01.CON")
+            Dim wrongPath As String = NewFile("1234567XOBSAREL01.CON", content)
             Dim shown As List(Of String) = Process(form, wrongPath, output)
             Assert.StartsWith("ERROR: Incorrect input file name.", shown.First())
             Assert.Contains("> " & wrongPath, FailedLog(output))
