@@ -6,7 +6,7 @@ Public Module DESCrypto
     'TripleDES file encryption and decryption
     Public Sub DESCryptor128bit(key As String, sFullFilePath As String, soutput As String, isdecrypt As Boolean)
         Dim ucs As New ASCIIEncoding
-        Dim fin, fout As FileStream
+        Dim fin As FileStream, fout As FileStream = Nothing
         Dim bucs(23) As Byte
         Dim IV As Byte() = New Byte(7) {&H41, &H6E, &H44, &H1A, &H45, &HB2, &HC8, &HDB}
         Dim des As New TripleDESCryptoServiceProvider
@@ -14,15 +14,18 @@ Public Module DESCrypto
         If File.Exists(sFullFilePath) Then
             ucs.GetBytes(key, 0, key.Length, bucs, 0)
             fin = New FileStream(sFullFilePath, FileMode.Open, FileAccess.Read)
-            fout = New FileStream(Path.Combine(soutput, Path.GetFileName(sFullFilePath)), FileMode.Create, FileAccess.Write)
-            If isdecrypt Then
-                PerformOnFile(fin, fout, des.CreateDecryptor(bucs, IV))
-            Else
-                PerformOnFile(fin, fout, des.CreateEncryptor(bucs, IV))
-            End If
-            fin.Close()
-            fout.Close()
-            des.Clear()
+            Try
+                fout = New FileStream(Path.Combine(soutput, Path.GetFileName(sFullFilePath)), FileMode.OpenOrCreate, FileAccess.Write)
+                If isdecrypt Then
+                    PerformOnFile(fin, fout, des.CreateDecryptor(bucs, IV))
+                Else
+                    PerformOnFile(fin, fout, des.CreateEncryptor(bucs, IV))
+                End If
+            Finally
+                fin.Close()
+                fout?.Close()
+                des.Clear()
+            End Try
         End If
     End Sub
 
@@ -38,7 +41,7 @@ Public Module DESCrypto
         Do While pos < fin.Length
             count = fin.Read(ibuf, 0, 4096)
             cs.Write(ibuf, 0, count)
-            pos = CInt((pos + count) / DES.BlockSize * DES.BlockSize)
+            pos = CLng((pos + count) / DES.BlockSize * DES.BlockSize)
         Loop
         cs.Close()
         fin.Close()

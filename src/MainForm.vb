@@ -65,8 +65,8 @@ Public Class MainForm
 
                 If sfile.ToUpper.EndsWith(".CON") Then
                     Dim filegroupNo As String = sfileName.Remove(8)
-                    Dim fileManul As String = sfileName.Substring(8, 7)
-                    Dim fileseqno As String = sfileName.Substring(15, 2)
+                    Dim fileManul As String = Mid(sfileName, 9, 7)
+                    Dim fileseqno As String = Mid(sfileName, 16, 2)
 
                     If sfile.ToUpper.EndsWith(".CON") Then
                         If Not (IsNumeric(filegroupNo) AndAlso IsNumeric(fileseqno) AndAlso fileManul.ToUpper = "OBSAREL") Then

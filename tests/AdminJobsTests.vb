@@ -69,9 +69,21 @@ Public Class AdminJobsTests
             Dim encryptedPath As String = Path.Combine(encryptedFolder, "document1.txt")
             Assert.NotEqual(content, File.ReadAllBytes(encryptedPath))
 
+            ' Its own folder as output fails and keeps the source.
+            Assert.Equal({"Notice: Error found, Please check log."}, Process(form, sourcePath, Path.GetDirectoryName(sourcePath)))
+            Assert.Equal(content, File.ReadAllBytes(sourcePath))
+
             form.isDecrypt.Checked = True
             Process(form, encryptedPath, output)
             Assert.Equal(content, File.ReadAllBytes(Path.Combine(output, "document1.txt")))
+
+            ' Another key fails, and leaves neither file open.
+            Dim otherKey As String = Path.Combine(encryptedFolder, "Xocument1.txt")
+            File.Copy(encryptedPath, otherKey)
+            Assert.Equal({"Notice: Error found, Please check log."}, Process(form, otherKey, output))
+            For Each name In {otherKey, Path.Combine(output, "Xocument1.txt")}
+                File.Open(name, FileMode.Open, FileAccess.ReadWrite, FileShare.None).Close()
+            Next
         End Using
     End Sub
 End Class
