@@ -34,7 +34,7 @@ Public Class MainForm
 
         processing.Maximum = filesToEncrypt.Length
 
-        Dim Result As AESUtility.Mode = IIf(isDecrypt.Checked, AESUtility.Mode.Decrypt, AESUtility.Mode.Encrypt)
+        Dim processMode As AESUtility.Mode = IIf(isDecrypt.Checked, AESUtility.Mode.Decrypt, AESUtility.Mode.Encrypt)
 
         Dim inputStr As String = String.Empty
         Dim cfilecount As Integer = 0
@@ -42,7 +42,7 @@ Public Class MainForm
         Dim ferrorcount As Integer = 0
         Dim ferror As New Text.StringBuilder
         Dim targetPath As String = String.Empty
-        Dim success As String
+        Dim encryptedFileName As String
 
         strLogs.AppendLine(String.Format("{0} > {1}", DateTime.Now, "START"))
         ferror.AppendLine(String.Format("{0} > {1}", DateTime.Now, "START"))
@@ -70,7 +70,7 @@ Public Class MainForm
 
                     If sfile.ToUpper.EndsWith(".CON") Then
                         If Not (IsNumeric(filegroupNo) AndAlso IsNumeric(fileseqno) AndAlso fileManul.ToUpper = "OBSAREL") Then
-                            If Result = AESUtility.Mode.Encrypt Then
+                            If processMode = AESUtility.Mode.Encrypt Then
                                 MessageBox.Show(_errorMessage, "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 ferrorcount += 1
                                 ferror.AppendLine(String.Format("{0} > {1}", DateTime.Now, inputStr))
@@ -83,12 +83,12 @@ Public Class MainForm
                 Dim OriFileName As String = sfileName.Substring(0, 8)
 
                 If encType.SelectedIndex = 0 Then
-                    Dim encryptedContent() As Byte = AESUtility.FileProcess(sfile, OriFileName, Result)
-                    Dim outputFileName As String = AESUtility.GetHash(encryptedContent)
+                    Dim processedContent() As Byte = AESUtility.FileProcess(sfile, OriFileName, processMode)
+                    Dim contentHash As String = AESUtility.GetHash(processedContent)
                     If isDecrypt.Checked Then
                         If sfileName.EndsWith("_EC256") Then
-                            Dim mysFileName As String = sfileName.Remove(sfileName.Length - 46)
-                            targetPath = IO.Path.Combine(outputFolder.SelectedString, mysFileName & Path.GetExtension(sfile))
+                            Dim decryptedFileName As String = sfileName.Remove(sfileName.Length - 46)
+                            targetPath = IO.Path.Combine(outputFolder.SelectedString, decryptedFileName & Path.GetExtension(sfile))
                         Else
                             MessageBox.Show(_errorMessage, "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                             ferrorcount += 1
@@ -96,10 +96,10 @@ Public Class MainForm
                             Continue For
                         End If
                     Else
-                        success = sfileName & outputFileName & "_EC256" & Path.GetExtension(sfile)
-                        targetPath = IO.Path.Combine(outputFolder.SelectedString, success)
+                        encryptedFileName = sfileName & contentHash & "_EC256" & Path.GetExtension(sfile)
+                        targetPath = IO.Path.Combine(outputFolder.SelectedString, encryptedFileName)
                     End If
-                    IO.File.WriteAllBytes(targetPath, encryptedContent)
+                    IO.File.WriteAllBytes(targetPath, processedContent)
                 Else
 
                     DESCrypto.DESCryptor128bit(AESUtility.GetKey(OriFileName), sfile, outputFolder.SelectedString, isDecrypt.Checked)
@@ -124,9 +124,9 @@ Public Class MainForm
 
         If ferrorcount = 0 Then
             If encryptTab.SelectedIndex = 0 Then
-                MessageBox.Show(String.Format("<{0}> is {1} successfully and is renamed as <{2}>.", inputStr, IIf(Result = AESUtility.Mode.Decrypt, "decrypted", "encrypted"), targetPath), "Notice", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                MessageBox.Show(String.Format("<{0}> is {1} successfully and is renamed as <{2}>.", inputStr, IIf(processMode = AESUtility.Mode.Decrypt, "decrypted", "encrypted"), targetPath), "Notice", MessageBoxButtons.OK, MessageBoxIcon.Information)
             ElseIf encryptTab.SelectedIndex = 1 Then
-                MessageBox.Show(String.Format("The folder <{0}> has been finished {1}", inputFolder.SelectedString, IIf(Result = AESUtility.Mode.Decrypt, "decrypted", "encrypted")), "Notice", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                MessageBox.Show(String.Format("The folder <{0}> has been finished {1}", inputFolder.SelectedString, IIf(processMode = AESUtility.Mode.Decrypt, "decrypted", "encrypted")), "Notice", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
 
         Else
