@@ -23,11 +23,9 @@ Public Class MainForm
 
 
         Dim filesToEncrypt() As String = New String() {}
-        Dim fileList As New List(Of String)
 
         If encryptTab.SelectedIndex = 0 Then
-            fileList.Add(inputFile.SelectedString)
-            filesToEncrypt = fileList.ToArray
+            filesToEncrypt = {inputFile.SelectedString}
         ElseIf encryptTab.SelectedIndex = 1 Then
             filesToEncrypt = Directory.GetFiles(inputFolder.SelectedString)
         End If
