@@ -5,21 +5,21 @@ Imports System.IO
 Public Module DESCrypto
     'TripleDES file encryption and decryption
     Public Sub DESCryptor128bit(key As String, sFullFilePath As String, soutput As String, isdecrypt As Boolean)
-        Dim ucs As New ASCIIEncoding
+        Dim ascii As New ASCIIEncoding
         Dim fin As FileStream, fout As FileStream = Nothing
-        Dim bucs(23) As Byte
+        Dim keyBytes(23) As Byte
         Dim IV As Byte() = New Byte(7) {&H41, &H6E, &H44, &H1A, &H45, &HB2, &HC8, &HDB}
         Dim des As New TripleDESCryptoServiceProvider
 
         If File.Exists(sFullFilePath) Then
-            ucs.GetBytes(key, 0, key.Length, bucs, 0)
+            ascii.GetBytes(key, 0, key.Length, keyBytes, 0)
             fin = New FileStream(sFullFilePath, FileMode.Open, FileAccess.Read)
             Try
                 fout = New FileStream(Path.Combine(soutput, Path.GetFileName(sFullFilePath)), FileMode.OpenOrCreate, FileAccess.Write)
                 If isdecrypt Then
-                    PerformOnFile(fin, fout, des.CreateDecryptor(bucs, IV))
+                    PerformOnFile(fin, fout, des.CreateDecryptor(keyBytes, IV))
                 Else
-                    PerformOnFile(fin, fout, des.CreateEncryptor(bucs, IV))
+                    PerformOnFile(fin, fout, des.CreateEncryptor(keyBytes, IV))
                 End If
             Finally
                 fin.Close()
